@@ -10,6 +10,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Public Class indent_deptwiseissue_aspx
         Inherits Global.Indent_DeptWiseIssue
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
