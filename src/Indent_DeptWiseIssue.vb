@@ -697,7 +697,6 @@ Partial Class Indent_DeptWiseIssue
                     div_amount.InnerText = FormatNumber("0", decimalCount)
                     For row As Integer = 0 To RptrDeptIssueTable.Items.Count - 1
                         datarow = dt.NewRow
-                        i = i + 1
                         datarow("slno") = i
                         datarow("ItemSlno") = CType(.Items(row).FindControl("hdnItemId"), HtmlInputHidden).Value
                         datarow("DbSerialNo") = CType(.Items(row).FindControl("hdnDBSerialNo"), HtmlInputHidden).Value
