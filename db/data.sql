@@ -35,7 +35,8 @@ INSERT INTO item_stock (ou_code, itc_doctype, itc_docno, itc_slno, it_code, itc_
     ('ST01', 'GRN', '1001', 2, 'GAU01', 'GA2301', current_date - 10, 40, 0, 5),
     ('ST01', 'GRN', '1004', 2, 'GAU01', 'GA2404', current_date + 50, 0, 0, 5),
     ('ST01', 'GRN', '1003', 3, 'GAU01', 'GA2403', current_date + 200, 25, 0, 6),
-    ('ST01', 'GRN', '1002', 4, 'GAU01', 'GA2402', current_date + 100, 15, 0, 5);
+    ('ST01', 'GRN', '1002', 4, 'GAU01', 'GA2402', current_date + 100, 15, 0, 5),
+    ('ST01', 'GRN', '1004', 3, 'BND01', 'BN2301', current_date + 100, 0, 0, 30);
 
 -- A pending request of Ward A to the Main Store.
 INSERT INTO dept_request (rq_oucode, rq_store) VALUES ('WD01', 'ST01');

@@ -43,6 +43,13 @@ Namespace Cylaza.Sysatro.CAS.Core
                             "WHERE s.it_code = @p0 AND s.ou_code = @p1 ORDER BY s.itd_expdate, s.itc_batchno", itemCode, CStr(outlet))
         End Function
 
+        ''' <summary>The items with batches in the outlet whose code or name holds the text.</summary>
+        Public Function GetItemList(ByVal text As String, ByVal outlet As Object) As DataTable
+            Return Db.Query("SELECT i.it_code, i.itc_desc, c.mcc_batchrqd, i.it_cssd FROM item i JOIN item_category c ON c.mc_code = i.mc_code " &
+                            "WHERE EXISTS (SELECT 1 FROM item_stock s WHERE s.it_code = i.it_code AND s.ou_code = @p0) " &
+                            "AND (i.it_code ILIKE '%' || @p1 || '%' OR i.itc_desc ILIKE '%' || @p1 || '%') ORDER BY i.itc_desc LIMIT 20", CStr(outlet), If(text, ""))
+        End Function
+
         Public Function GetDeptIssueHistory(ByVal fromDate As Date, ByVal toDate As Date, ByVal docNo As String, ByVal clinic As String, ByVal outlet As String) As DataTable
             Return Db.Query("SELECT row_number() OVER (ORDER BY d.imc_slno DESC) AS slno, d.im_no, to_char(d.imd_date, 'DD/MM/YYYY') AS imd_date, d.imc_recv, " &
                             "c.mhc_desc, o.ouc_desc, d.imc_user AS usc_name, d.imc_cancel AS cancel, d.imc_slno " &

@@ -75,6 +75,15 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub ItemListForTheEntryRow()
+        Dim page = PageClient.Open()
+        Assert.Equal("[[""PCM500"",""Paracetamol 500mg Tab"",""Y"",""0""]]", page.PageMethod("GetItemList", "{""prefix"":""para""}"))
+        Assert.Equal("[[""GAU01"",""Gauze Swab"",""N"",""0""]]", page.PageMethod("GetItemList", "{""prefix"":""gau""}"))
+        Assert.Equal("[[""CSS01"",""Dressing Set"",""Y"",""1""]]", page.PageMethod("GetItemList", "{""prefix"":""CSS""}"))
+        Assert.Equal("[]", page.PageMethod("GetItemList", "{""prefix"":""aspirin""}"))
+    End Sub
+
+    <Fact>
     Public Sub AddLine()
         Dim page = PageClient.Open()
         page.AddLine("PCM500", "Paracetamol 500mg Tab", "PC2402", "3", "2")
@@ -86,7 +95,7 @@ Public Class JobTests
     <Fact>
     Public Sub SplitByBatch()
         Dim page = PageClient.Open()
-        page.PickBatch("GAU01", "Gauze Swab", "GA2402", "30", "", "N")
+        page.PickBatch("GAU01", "Gauze Swab", "GA2402", "30", "")
         page.SetField("txt_batch", "") : page.SetField("hdn_batch", "")
         page.Post(page.Name("StoreReqImagebtnAdd"), "image")
         Assert.Contains("$('#btSplitByBatch').trigger('click');", page.Scripts)
@@ -95,8 +104,8 @@ Public Class JobTests
         Assert.Equal({"1 GAU01 Gauze Swab 15 0 5.00 15 0 75.00", "2 GAU01 Gauze Swab 25 0 6.00 15 0 90.00"}, page.Lines())
         Assert.Equal({"GA2402", "GA2403"}, {page.Fields(PageClient.Row(1, "hdnbatch")), page.Fields(PageClient.Row(2, "hdnbatch"))})
 
-        page.PickBatch("GAU01", "Crepe Bandage", "GA2402", "1", "", "N")
-        page.SetField("hdnFooterMedCode", "BND01")
+        page.PickBatch("BND01", "Crepe Bandage", "BN2301", "1", "")
+        page.SetField("txt_batch", "") : page.SetField("hdn_batch", "")
         page.Post("btSplitByBatch", "button")
         Assert.Contains("ShowError('Warning','Stock is not available')", page.Scripts)
     End Sub
@@ -129,7 +138,7 @@ Public Class JobTests
         page.SetField("ddlOutlet", "CS01")
         page.Post("ddlOutlet")
         Assert.Equal("C", page.Fields("hdnOutType"))
-        page.PickBatch("CSS01", "Dressing Set", "CS2401", "1", "", "Y", "1")
+        page.PickBatch("CSS01", "Dressing Set", "CS2401", "1", "")
         page.Post(page.Name("StoreReqImagebtnAdd"), "image")
         Assert.Single(page.Lines())
 

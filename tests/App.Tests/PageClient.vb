@@ -77,20 +77,21 @@ Public Class PageClient
         End While
     End Sub
 
-    ''' <summary>Calls a page method as the page's script does.</summary>
+    ''' <summary>Calls a page method as the page's script does; answers what "d" holds (a string unquoted, else JSON).</summary>
     Public Function PageMethod(ByVal method As String, ByVal json As String) As String
         Dim response As HttpResponseMessage = http.PostAsync(PagePath & "/" & method, New StringContent(json, System.Text.Encoding.UTF8, "application/json")).Result
-        Dim body As String = response.Content.ReadAsStringAsync().Result
-        Return Regex.Unescape((Regex.Match(body, "^\{""d"":""(.*)""\}$", RegexOptions.Singleline).Groups(1).Value))
+        Dim d As String = Regex.Match(response.Content.ReadAsStringAsync().Result, "^\{""d"":(.*)\}$", RegexOptions.Singleline).Groups(1).Value
+        Return If(d.StartsWith(""""), Regex.Unescape(d.Substring(1, d.Length - 2)), d)
     End Function
 
     ''' <summary>Fills the entry row as a click on the batch's row of BindBatch's table does (getItemDetails), then sets the quantities.</summary>
-    Public Sub PickBatch(ByVal itemCode As String, ByVal itemName As String, ByVal batch As String, ByVal qty As String, ByVal loose As String, Optional ByVal batchRequired As String = "Y", Optional ByVal cssd As String = "0")
+    Public Sub PickBatch(ByVal itemCode As String, ByVal itemName As String, ByVal batch As String, ByVal qty As String, ByVal loose As String)
+        Dim item As Match = Regex.Match(PageMethod("GetItemList", "{""prefix"":""" & itemCode & """}"), "\[""" & itemCode & """,""[^""]*"",""(\w)"",""(\w)""\]")
         Dim table As String = PageMethod("BindBatch", "{""itemCode"":""" & itemCode & """}")
         Dim row As String = Regex.Split(table, "<tr ").First(Function(r) r.Contains("id='hdn_batch' value='" & batch & "'"))
         Dim hidden = Function(id As String) Regex.Match(row, "id='" & id & "' value='([^']*)'").Groups(1).Value
         SetField("txt_ItemAlias", itemCode) : SetField("txt_MedList", itemName) : SetField("hdnFooterMedCode", itemCode)
-        SetField("hdnbatchMandatory", batchRequired) : SetField("hid_CSSD", cssd)
+        SetField("hdnbatchMandatory", item.Groups(1).Value) : SetField("hid_CSSD", item.Groups(2).Value)
         SetField("txt_batch", batch) : SetField("hdn_batch", batch)
         SetField("txt_QOH", hidden("hdn_qoh")) : SetField("txt_qohloose", hidden("hdn_itnloose")) : SetField("hdn_ItnLoose", hidden("hdn_itnloose"))
         SetField("txt_Rate", hidden("hdn_itnMrp")) : SetField("hidMrp", hidden("hdn_itnMrp")) : SetField("hid_MrpType", hidden("hdn_mrptype"))

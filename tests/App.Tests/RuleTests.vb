@@ -12,7 +12,7 @@ Public Class RuleTests
     Public Sub AddRowRefusesAnEntryRowThatBreaksARule(ByVal item As String, ByVal batch As String, ByVal qty As String, ByVal loose As String, ByVal times As Integer, ByVal warning As String)
         Dim page = PageClient.Open()
         For i As Integer = 1 To times
-            If item <> "" Then page.PickBatch(item, item, If(batch = "", "PC2402", batch), qty, loose, cssd:=If(item = "CSS01", "1", "0"))
+            If item <> "" Then page.PickBatch(item, item, If(batch = "", "PC2402", batch), qty, loose)
             If batch = "" Then page.SetField("txt_batch", "") : page.SetField("hdn_batch", "")
             page.Post(page.Name("StoreReqImagebtnAdd"), "image")
         Next
