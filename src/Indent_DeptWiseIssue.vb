@@ -904,6 +904,7 @@ Partial Class Indent_DeptWiseIssue
             End If
             _result = SaveData()
             hdnSerial.Value = _result
+            hdn_imcSlno.Value = _result
             If _result.Trim <> "" And Request("SrcSlno") <> "" Then
                 _genfun.RunScript(Me, "ShowError('Info','Data Saved');$('.ClsReq').attr('disabled','disabled');$('#btnSave').hide();$('#BtnCancel').show();", False)
                 BtnCancel.Visible = True

@@ -63,6 +63,11 @@ Public Class JobTests
         Assert.Equal("I", PageClient.Sql("SELECT rq_status FROM dept_request WHERE src_slno = 1"))
         Assert.Equal(Val(before(0)) - 20, Val(PageClient.Stock("PC2405")))
         Assert.Equal(Val(before(1)) - 10, Val(PageClient.Stock("GL2401")))
+        ' The request view keeps Delete for the issue just saved.
+        page.Post("BtnCancel")
+        page.Post("MsgButton", "button")
+        Assert.Contains("ShowError('Info','Cancelled successfully')", page.Scripts)
+        Assert.Equal(before, {PageClient.Stock("PC2405"), PageClient.Stock("GL2401")})
     End Sub
 
     <Fact>
