@@ -60,6 +60,7 @@ http {
         root $ROOT/src;
         location /lib/jquery/ { alias $ROOT/node_modules/jquery/dist/; }
         location /lib/jquery-ui/ { alias $ROOT/node_modules/jquery-ui/dist/; }
+        location ~* ^/img/(.+)\$ { alias $ROOT/src/Img/\$1; }
         location / {
             include /etc/nginx/fastcgi_params;
             fastcgi_param SCRIPT_FILENAME \$document_root\$fastcgi_script_name;
