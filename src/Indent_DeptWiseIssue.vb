@@ -1210,10 +1210,13 @@ Partial Class Indent_DeptWiseIssue
             SplitItemToDiffBatch(datarow("MedCode"), dt, datarow)
             RptrDeptIssueTable.DataSource = dt
             RptrDeptIssueTable.DataBind()
+            Dim Amount As Double = 0
             For row As Integer = 0 To RptrDeptIssueTable.Items.Count - 1
                 CType(RptrDeptIssueTable.Items(row).FindControl("rate"), Label).Text = FormatNumber(CType(RptrDeptIssueTable.Items(row).FindControl("rate"), Label).Text, InventoryCount)
                 CType(RptrDeptIssueTable.Items(row).FindControl("Itamount"), Label).Text = FormatNumber(CType(RptrDeptIssueTable.Items(row).FindControl("Itamount"), Label).Text, decimalCount)
+                Amount = Amount + CDbl(dt.Rows(row)("Itamount"))
             Next
+            div_amount.InnerHtml = FormatNumber(Amount, decimalCount)
             footer = Nothing
         Catch ex As Exception
             _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
@@ -1262,6 +1265,18 @@ Partial Class Indent_DeptWiseIssue
                         _Dtprol = _DtProList.NewRow
                         _Dtprol("issueqty") = "0"
                         _Dtprol("looseqty") = "0"
+                        Dim _dtExp As DateTime
+                        While True
+                            _genfun.ConvertToDate(_dt.Rows(j)("Itd_Expdate").ToString, _dtExp, "dd/MM/yyyy")
+                            If _dtExp < Date.Today Then
+                                j = j + 1
+                                If j > _dt.Rows.Count - 1 Then
+                                    Exit Sub
+                                End If
+                            Else
+                                Exit While
+                            End If
+                        End While
                         Dim _batch1 As String = _dt.Rows(j)("Batch").ToString.Trim
                         Dim _it_code1 As String = _dt.Rows(j)("IT_CODE").ToString.Trim
                         Dim _docno1 As String = _dt.Rows(j)("ITC_DOCNO").ToString.Trim
@@ -1302,18 +1317,6 @@ Partial Class Indent_DeptWiseIssue
                         'End of checking item already added in list
                         Dim _QOHTable As Integer = If(IsDBNull(_dt.Rows(j)("Itn_Qty")) = True, 0, _dt.Rows(j)("Itn_Qty"))
 
-                        Dim _dtExp As DateTime
-                        While True
-                            _genfun.ConvertToDate(_dt.Rows(j)("Itd_Expdate").ToString, _dtExp, "dd/MM/yyyy")
-                            If _dtExp < Date.Today Then
-                                j = j + 1
-                                If j > _dt.Rows.Count - 1 Then
-                                    Exit Sub
-                                End If
-                            Else
-                                Exit While
-                            End If
-                        End While
                         _Dtprol("Slno") = _DtProList.Rows.Count + 1
                         _Dtprol("Batch") = _dt.Rows(j)("Batch").ToString
                         _Dtprol("Item") = _item

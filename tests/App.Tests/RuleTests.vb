@@ -30,6 +30,21 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub SplitTotalsTheLinesAndPassesOverABatchAlreadyAdded()
+        Dim page = PageClient.Open()
+        page.AddLine("GLV01", "Surgical Gloves (pair)", "GL2401", "2")
+        ' Gauze Swab's first batch is expired: the check of batches already on the list must look past it.
+        For Each qty In {"30", "100"}
+            page.PickBatch("GAU01", "Gauze Swab", "GA2402", qty, "")
+            page.SetField("txt_batch", "") : page.SetField("hdn_batch", "")
+            page.Post("btSplitByBatch", "button")
+        Next
+        Assert.Contains("ShowError('Warning','Item already added')", page.Scripts)
+        Assert.Equal(3, page.Lines().Count)
+        Assert.Equal("195.00", page.Text("div_amount"))
+    End Sub
+
+    <Fact>
     Public Sub LooseShortOfStockOpensAUnitAndCancelPutsAllBack()
         Dim page = PageClient.Open()
         Dim before As String = PageClient.Stock("PC2402")
