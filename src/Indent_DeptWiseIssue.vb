@@ -492,14 +492,14 @@ Partial Class Indent_DeptWiseIssue
                             datarow("MCC_BATCHRQD") = "Y"
                         End If
 
-                        Amount = FormatNumber(Val(Amount) + Val(_GMBQty), decimalCount)
+                        Amount = FormatNumber(Val(Amount.Replace(",", "")) + Val(_GMBQty), decimalCount)
 
                         slno = (datarow("ItemSlno"))
                         dt.Rows.Add(datarow)
                     Next row
                 End With
 
-                div_amount.InnerHtml = (Val(Amount) - Val(hidetamount.Value)).ToString
+                div_amount.InnerHtml = (Val(Amount.Replace(",", "")) - Val(hidetamount.Value.Replace(",", ""))).ToString
                 hidetamount.Value = ""
                 Amount = FormatNumber(div_amount.InnerHtml, decimalCount)
 
@@ -629,7 +629,7 @@ Partial Class Indent_DeptWiseIssue
                     datarow("MCC_BATCHRQD") = "N"
                 End If
 
-                Amount = FormatNumber(Val(Amount) + Val(Amt), decimalCount)
+                Amount = FormatNumber(Val(Amount.Replace(",", "")) + Val(Amt), decimalCount)
 
                 If dt.Select("MedCode='" & CType(footer1.FindControl("hdnFooterMedCode"), HtmlInputHidden).Value & "' and   batch='" & CType(footer1.FindControl("txt_batch"), HtmlInputText).Value & "'").Count() = 0 Then
                     dt.Rows.Add(datarow)
@@ -731,7 +731,7 @@ Partial Class Indent_DeptWiseIssue
                             i = i + 1
                             datarow("slno") = i
                             dt.Rows.Add(datarow)
-                            div_amount.InnerText = FormatNumber(Val(div_amount.InnerText) + Val(_imcAmount), decimalCount)
+                            div_amount.InnerText = FormatNumber(Val(div_amount.InnerText.Replace(",", "")) + Val(_imcAmount), decimalCount)
                             batch = CType(.Items(row).FindControl("lblSlno"), Label).Text
                             If batch = "" Then
                                 datarow("MCC_BATCHRQD") = "N"

@@ -30,6 +30,23 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub TotalAmountPastAThousandFollowsAddEditAndDelete()
+        ' Amounts show with a group separator (1,000.00): every step must read them back whole.
+        Dim page = PageClient.Open()
+        page.AddLine("AMX250", "Amoxicillin 250mg Cap", "AM2401", "200")
+        page.AddLine("GLV01", "Surgical Gloves (pair)", "GL2401", "4")
+        page.AddLine("SYR100", "Cough Syrup 100ml", "SY2402", "1")
+        Assert.Equal("1,120.00", page.Text("div_amount"))
+        page.Post(PageClient.Row(1, "DietListingimgEdit"), "image")
+        page.SetField("txt_IssueQty", "190")
+        page.Post(page.Name("StoreReqImagebtnAdd"), "image")
+        Assert.Equal("1,070.00", page.Text("div_amount"))
+        page.AddLine("PCM500", "Paracetamol 500mg Tab", "PC2405", "10")
+        page.Post(PageClient.Row(4, "DietListingimgDelete"), "image")
+        Assert.Equal("1,070.00", page.Text("div_amount"))
+    End Sub
+
+    <Fact>
     Public Sub SplitTotalsTheLinesAndPassesOverABatchAlreadyAdded()
         Dim page = PageClient.Open()
         page.AddLine("GLV01", "Surgical Gloves (pair)", "GL2401", "2")
