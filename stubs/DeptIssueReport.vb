@@ -19,15 +19,14 @@ Public Class DeptIssueReport
         Dim challan As Boolean = context.Request.QueryString("type") = "D"
         Dim title As String = If(challan, "Delivery Challan", "Department Issue")
         Dim bll As New IndentBLL
-        Dim lines As DataTable = bll.GetDeptWiseIssueItemDetails(If(context.Request.QueryString("serial"), ""))
+        Dim lines As DataTable = bll.GetDeptWiseIssueItemDetails(context.Request.QueryString("serial"))
         Dim html As New Text.StringBuilder
         html.AppendFormat("<html><head><title>{0}</title></head><body onload='window.print();'><h3>{0}</h3>", title)
         If lines.Rows.Count > 0 Then
             Dim settings = bll.GetHospitalSettings
             Dim head As DataRow = lines.Rows(0)
-            Dim outlet As DataTable = bll.GetOutlets(head("imc_oucode"))
             html.AppendFormat("<p>Date: {0}<br />To Outlet: {1}<br />Received By: {2}</p><table border='1' cellspacing='0' cellpadding='4'><tr><th>#</th><th>Item</th><th>Batch</th><th>Issue Qty</th><th>Loose Qty</th>",
-                              head("imddate"), HttpUtility.HtmlEncode(If(outlet.Rows.Count > 0, outlet.Rows(0)("ouc_desc"), head("imc_oucode"))), HttpUtility.HtmlEncode(head("imc_recv").ToString))
+                              head("imddate"), HttpUtility.HtmlEncode(bll.GetOutlets(head("imc_oucode")).Rows(0)("ouc_desc")), HttpUtility.HtmlEncode(head("imc_recv").ToString))
             If Not challan Then html.Append("<th>Rate</th><th>Amount</th>")
             html.Append("</tr>")
             For Each line As DataRow In lines.Rows
