@@ -77,6 +77,15 @@ Public Class JobTests
         Assert.Contains("onclick='getItemDetails(this);'", table)
         Assert.True(table.IndexOf("PC2402") < table.IndexOf("PC2405"), "earliest expiry first")
         Assert.Contains("Item Details Not Found.", page.PageMethod("BindBatch", "{""itemCode"":""NONE""}"))
+        ' A description with an apostrophe stays whole in its hidden field.
+        PageClient.Sql("UPDATE item SET itc_desc = 'Children''s Syrup' WHERE it_code = 'SYR100'; UPDATE item_category SET mcc_desc = 'Doctor''s Drugs' WHERE mc_code = 'DRG'")
+        Try
+            table = page.PageMethod("BindBatch", "{""itemCode"":""SYR100""}")
+            Assert.Contains("id='hdn_itc_Desc' value='Children&#39;s Syrup'", table)
+            Assert.Contains("id='hdn_mcc_desc' value='Doctor&#39;s Drugs'", table)
+        Finally
+            PageClient.Sql("UPDATE item SET itc_desc = 'Cough Syrup 100ml' WHERE it_code = 'SYR100'; UPDATE item_category SET mcc_desc = 'Drugs' WHERE mc_code = 'DRG'")
+        End Try
     End Sub
 
     <Fact>
