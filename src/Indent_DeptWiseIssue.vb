@@ -1044,6 +1044,7 @@ Partial Class Indent_DeptWiseIssue
         Dim _date As DateTime
         If _genfun.ConvertToDate(div_date.InnerText, _date, "dd/MM/yyyy") = False Then
             _genfun.RunScript(Me, "ShowError('Error','Invalid Date');", False)
+            Exit Sub
         End If
         Dim _result As Integer = New PharmacyStoreBLL().CheckMonthlyProcessExists(Session("IndentOutletCode"), _date, "O")
         If _result = 0 Then
