@@ -887,7 +887,7 @@ Partial Class Indent_DeptWiseIssue
         Catch ex As Exception
             _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
-        Return Nothing
+        Return ""
     End Function
     Protected Sub SaveButton_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles SaveButton.ServerClick
 
