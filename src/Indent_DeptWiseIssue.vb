@@ -1015,7 +1015,7 @@ Partial Class Indent_DeptWiseIssue
                             CType(.Items(row).FindControl("Itamount"), Label).Text = FormatNumber(CType(.Items(row).FindControl("Itamount"), Label).Text, decimalCount)
                         Next
                     End With
-                    div_amount.InnerHtml = FormatNumber(IIf(IsDBNull(_dt.Rows(0)("Itnamount").ToString), 0, _dt.Rows(0)("Itnamount").ToString), decimalCount)
+                    div_amount.InnerHtml = FormatNumber(IIf(IsDBNull(_dt.Rows(0)("Itnamount")), 0, _dt.Rows(0)("Itnamount").ToString), decimalCount)
                     ddlOutlet.SelectedValue = _dt.Rows(0)("IMC_OUCODE")
                     ddlClinic.SelectedValue = _dt.Rows(0)("IMC_DESTMHCODE")
                     txt_ReceivedBy.Value = IIf(IsDBNull(_dt.Rows(0)("IMC_RECV")), "", _dt.Rows(0)("IMC_RECV"))
