@@ -1243,7 +1243,7 @@ Partial Class Indent_DeptWiseIssue
             _dt.AcceptChanges()
             If _dt.Rows.Count = 0 Then
                 _genfun.RunScript(Me, "ShowError('Warning','Stock is not available');", False)
-                _genfun.RunScript(Me, "$('#RptrStoreRequestTable_txt_MedList').focus();$('#RptrStoreRequestTable_txt_MedList').select();", False)
+                _genfun.RunScript(Me, "$('#RptrDeptIssueTable_txt_MedList').focus();$('#RptrDeptIssueTable_txt_MedList').select();", False)
                 Exit Sub
             End If
             If _dt.Rows.Count > 0 Then
