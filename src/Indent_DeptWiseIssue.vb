@@ -1263,6 +1263,7 @@ Partial Class Indent_DeptWiseIssue
                 If _item <> "" Then
                     For j As Integer = 0 To _dt.Rows.Count - 1
                         '-----------------------------------------------------------------------
+                        If j > _dt.Rows.Count - 1 Then Exit For
                         _Dtprol = _DtProList.NewRow
                         _Dtprol("issueqty") = "0"
                         _Dtprol("looseqty") = "0"
@@ -1307,6 +1308,7 @@ Partial Class Indent_DeptWiseIssue
                                     _dt.Rows.RemoveAt(j)
                                     _dt.AcceptChanges()
                                     _genfun.RunScript(Me, "ShowError('Warning','Item already added');", False)
+                                    If j > _dt.Rows.Count - 1 Then Exit Sub
                                     _batch1 = _dt.Rows(j)("Batch").ToString.Trim
                                     _it_code1 = _dt.Rows(j)("IT_CODE").ToString.Trim
                                     _docno1 = _dt.Rows(j)("ITC_DOCNO").ToString.Trim
