@@ -134,7 +134,6 @@ Partial Class Indent_DeptWiseIssue
 
     End Sub
     Public Sub ClientSideJavaScriptExecute()
-        Dim obj As New GenFunction
     End Sub
 
     Public Sub LoadPageInitData() 'Date, Outlet,Medical center, user..
@@ -380,7 +379,6 @@ Partial Class Indent_DeptWiseIssue
         Dim slno As Integer = 0
         Dim Amount As String = ""
         Dim datarow As DataRow
-        Dim _genfun As New GenFunction
         dt.Columns.Add("slno")
         dt.Columns.Add("ItemSlno")
         dt.Columns.Add("DbSerialNo")
@@ -415,7 +413,6 @@ Partial Class Indent_DeptWiseIssue
 
         Dim Amt As Double = 0
         Dim _GMBQty As Double
-        Dim medcode As String
         Dim Footercheck As String
         Dim batch As String
         Select Case e.CommandName
@@ -522,8 +519,6 @@ Partial Class Indent_DeptWiseIssue
 
                 Dim footBreakable As String = CType(footer1.FindControl("hdn_Breakable"), HtmlInputHidden).Value
                 Dim footbreakQty As String = CType(footer1.FindControl("hdn_BreakQty"), HtmlInputHidden).Value
-                'SOLDEREX-226/20/03/17 - ItnLoose has Hospital Settings Decimal - Therefore use the hidden field to capture the Inventory Decimal
-                Dim ItnLoose As String = CType(footer1.FindControl("hdn_ItnLoose"), HtmlInputHidden).Value
                 Dim LooseQty As String = CType(footer1.FindControl("txt_looseqty"), HtmlInputText).Value
                 Dim QtyRequired As String = CType(footer1.FindControl("txt_IssueQty"), HtmlInputText).Value
                 Dim QOH As String = CType(footer1.FindControl("txt_QOH"), HtmlInputText).Value
@@ -777,7 +772,6 @@ Partial Class Indent_DeptWiseIssue
         Dim DeptIssueDto As New DeptWiseIssueDto
         Dim total As Double = 0
         Dim _resultSrcSlno As String
-        Dim Itembatch As Integer = 0
 
         Try
             For i As Integer = 0 To RptrDeptIssueTable.Items.Count - 1
@@ -973,14 +967,12 @@ Partial Class Indent_DeptWiseIssue
     End Sub
 
     Protected Sub ImgPendingSearch_Click(ByVal sender As Object, ByVal e As System.Web.UI.ImageClickEventArgs) Handles ImgPendingSearch.Click
-        Dim obj As New GenFunction
         Try
             FillDeptIssueHistory()
             ClientSideJavaScriptExecute()
-            Dim _GenFun As New GenFunction
-            _GenFun.RunScript(Me, "ChagePageView();", False)
+            _genfun.RunScript(Me, "ChagePageView();", False)
         Catch ex As Exception
-            obj.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
     End Sub
     Protected Sub RptrStoreReqHistory_ItemCommand(ByVal source As Object, ByVal e As System.Web.UI.WebControls.RepeaterCommandEventArgs) Handles RptrStoreReqHistory.ItemCommand
@@ -1004,7 +996,6 @@ Partial Class Indent_DeptWiseIssue
                         _genfun.RunScript(Me, "checkSrcSlno();$('.ClsReq').attr('disabled','disabled');$('#viewList').show();", False)
                         viewList.Visible = True
                     End If
-                    Dim datarow As DataRow = _dt.NewRow
                     btnPrint.Visible = True
                     btnDelivery.Visible = True
                     With RptrDeptIssueTable
@@ -1227,11 +1218,7 @@ Partial Class Indent_DeptWiseIssue
         Try
             Dim _dt As New DataTable
             Dim _BLL As New IndentBLL
-            Dim _QOH As String = ""
-            Dim _medCode As String = ""
-            Dim _Batch As String = ""
             Dim _item As String = ""
-            Dim _item_Code As String = ""
 
             _dt = _BLL.GetBatchList(medCode, HttpContext.Current.Session("IndentOutletCode"), "", "", "")
             If _dt.Rows.Count > 0 Then
@@ -1251,11 +1238,6 @@ Partial Class Indent_DeptWiseIssue
                 Dim i As Integer = 0
                 Dim _Dtprol As DataRow
                 _item = _dtNewRow("Item")
-                Dim _BatchList As Object = _dtNewRow("Batch")
-                Dim _medcodeList As Object = _dtNewRow("MedCode")
-                Dim _docno As Object = _dtNewRow("Docno")
-                Dim _doctype As Object = _dtNewRow("Doctype")
-                Dim _itcslno As Object = _dtNewRow("ItcSlno")
                 Dim _IssueQty As Decimal = Val(_dtNewRow("issueqty"))
                 Dim _LooseQty As Integer = Val(_dtNewRow("looseqty"))
                 Dim _BatchIssueQty As Integer = 0
@@ -1318,7 +1300,6 @@ Partial Class Indent_DeptWiseIssue
                             End With
                         Next
                         'End of checking item already added in list
-                        Dim _QOHTable As Integer = If(IsDBNull(_dt.Rows(j)("Itn_Qty")) = True, 0, _dt.Rows(j)("Itn_Qty"))
 
                         _Dtprol("Slno") = _DtProList.Rows.Count + 1
                         _Dtprol("Batch") = _dt.Rows(j)("Batch").ToString
@@ -1347,7 +1328,6 @@ Partial Class Indent_DeptWiseIssue
                         Dim _IsBatchAdded As Boolean = False
                         Dim _IsLooseBatchAdded As Boolean = False
                         If _IssueQty > 0 Or _LooseQty > 0 Then
-                            Dim _itcBatch As String = _dt.Rows(j)("Batch").ToString.Trim
                             Dim _itnQty As Integer = _dt.Rows(j)("Itn_Qty").ToString
                             Dim _itnLoose As String = _dt.Rows(j)("Itn_Loose").ToString
                             If _itnQty > 0 And _IssueQty > 0 Then
@@ -1364,14 +1344,6 @@ Partial Class Indent_DeptWiseIssue
                                         _genfun.RunScript(Me, "ShowError('Warning','Requested quantity is not avalilable.Available quantity is  " & _itnQty & " (No.)');", False)
                                         Exit Sub
                                     End If
-                                End If
-                                Dim _issueQty1 As Decimal = 0
-                                If IsDBNull(_Dtprol("issueqty")) = True Then
-                                    _issueQty1 = 0
-                                ElseIf _Dtprol("issueqty") = "" Then
-                                    _issueQty1 = 0
-                                Else
-                                    _issueQty1 = Convert.ToDecimal(_Dtprol("issueqty"))
                                 End If
                             End If
                             If (_itnQty > 0 Or _itnLoose > 0) And _LooseQty > 0 Then
@@ -1391,11 +1363,6 @@ Partial Class Indent_DeptWiseIssue
                             End If
                             _BatchIssueQty = _BatchIssueQty + Convert.ToDecimal(_Dtprol("issueqty"))
                             _BatchLooseIssueQty = _BatchLooseIssueQty + Convert.ToDecimal(_Dtprol("looseqty"))
-                            Dim reqQty As Decimal
-                            If i = 0 Then
-                                reqQty = _BatchIssueQty + _BatchLooseIssueQty
-                            End If
-                            reqQty = reqQty - (Convert.ToDecimal(_itnQty) + Convert.ToDecimal(_itnLoose))
                             If _BatchIssueQty + _BatchLooseIssueQty > 0 Then
                                 If _BatchLooseIssueQty < _LooseQty And _LooseQty > Convert.ToDecimal(_itnLoose) And _LooseQty > 0 Then
                                     If Not _IsLooseBatchAdded And _BatchLooseIssueQty < _LooseQty Then
@@ -1428,16 +1395,12 @@ Partial Class Indent_DeptWiseIssue
         End Try
     End Sub
     Private Sub CalculateAmount(ByRef _Dtprow As DataRow)
-        Dim medCode As String
         Dim ReqQty As Double = 0
-        Dim Qty As Integer
         Dim Amount As Double
         Dim Strip As Double
         Dim Pack As Double
-        Dim Amount1 As Double = 0
         Dim BreakQty As Integer
         Dim Breakable As String
-        Dim NoOfBatch As Integer
         Dim Issueqty As Integer = _Dtprow("issueqty")
         Dim Looseqty As Integer = _Dtprow("looseqty")
         Dim Mrptype As String = _Dtprow("mrptype")
