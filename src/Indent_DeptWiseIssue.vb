@@ -412,7 +412,7 @@ Partial Class Indent_DeptWiseIssue
         dt.Columns.Add("Issitcode")
 
         Dim Amt As Double = 0
-        Dim _GMBQty As Double
+        Dim _RowAmount As Double
         Dim Footercheck As String
         Dim batch As String
         Select Case e.CommandName
@@ -480,7 +480,7 @@ Partial Class Indent_DeptWiseIssue
                         datarow("cssd") = CType(.Items(row).FindControl("hidCSSD"), HtmlInputHidden).Value
                         datarow("Itamount") = FormatNumber(CType(.Items(row).FindControl("hidamount"), HtmlInputHidden).Value, decimalCount)
                         datarow("ItemQty") = CType(.Items(row).FindControl("lblReqQty"), Label).Text
-                        _GMBQty = FormatNumber(CType(.Items(row).FindControl("hidamount"), HtmlInputHidden).Value, decimalCount)
+                        _RowAmount = FormatNumber(CType(.Items(row).FindControl("hidamount"), HtmlInputHidden).Value, decimalCount)
                         batch = CType(.Items(row).FindControl("lblSlno"), Label).Text
                         'If batch of row  is empty then marked as N
                         If batch = "" Then
@@ -489,7 +489,7 @@ Partial Class Indent_DeptWiseIssue
                             datarow("MCC_BATCHRQD") = "Y"
                         End If
 
-                        Amount = FormatNumber(Val(Amount.Replace(",", "")) + Val(_GMBQty), decimalCount)
+                        Amount = FormatNumber(Val(Amount.Replace(",", "")) + Val(_RowAmount), decimalCount)
 
                         slno = (datarow("ItemSlno"))
                         dt.Rows.Add(datarow)
@@ -518,33 +518,30 @@ Partial Class Indent_DeptWiseIssue
 
 
                 Dim footBreakable As String = CType(footer1.FindControl("hdn_Breakable"), HtmlInputHidden).Value
-                Dim footbreakQty As String = CType(footer1.FindControl("hdn_BreakQty"), HtmlInputHidden).Value
+                Dim footBreakQty As String = CType(footer1.FindControl("hdn_BreakQty"), HtmlInputHidden).Value
                 Dim LooseQty As String = CType(footer1.FindControl("txt_looseqty"), HtmlInputText).Value
                 Dim QtyRequired As String = CType(footer1.FindControl("txt_IssueQty"), HtmlInputText).Value
                 Dim QOH As String = CType(footer1.FindControl("txt_QOH"), HtmlInputText).Value
                 Dim QOHLooseQty As String = CType(footer1.FindControl("txt_qohloose"), HtmlInputText).Value
-                Dim Item As Object = IIf(IsDBNull(CType(footer1.FindControl("txt_IssueQty"), HtmlInputText).Value), "0", CType(footer1.FindControl("txt_IssueQty"), HtmlInputText).Value)
-                Dim LooseIssueQty As String = CType(footer1.FindControl("txt_looseqty"), HtmlInputText).Value
                 Dim MrpType As String = CType(footer1.FindControl("hid_MrpType"), HtmlInputHidden).Value
                 Dim mrp As String = CType(footer1.FindControl("hidMrp"), HtmlInputHidden).Value.Replace(",", "")
                 Dim Pack As String = CType(footer1.FindControl("hdn_ItnPack"), HtmlInputHidden).Value
                 Dim Strip As String = CType(footer1.FindControl("hdn_ItnStrip"), HtmlInputHidden).Value
-                Dim footBreakQtyText As String = CType(footer1.FindControl("hdn_BreakQty"), HtmlInputHidden).Value
 
-                If Val(Item) = 0 And Val(LooseIssueQty) = 0 Then
+                If Val(QtyRequired) = 0 And Val(LooseQty) = 0 Then
                     _genfun.RunScript(Me, "ShowError('Warning','Enter Issue Qty or Loose Qty');", False)
                     CType(footer1.FindControl("txt_IssueQty"), HtmlInputText).Focus()
                     Exit Sub
                 End If
 
-                If Val(Item) > 0 AndAlso Val(Item) > Val(QOH) Then
+                If Val(QtyRequired) > 0 AndAlso Val(QtyRequired) > Val(QOH) Then
                     _genfun.RunScript(Me, "ShowError('Warning','Issue Qty should not be greater than selected Batch Qty');", False)
                     CType(footer1.FindControl("txt_IssueQty"), HtmlInputText).Focus()
                     Exit Sub
                 End If
 
                 If footBreakable = "Y" Then
-                    If Val(LooseIssueQty) > Val(footbreakQty) Then
+                    If Val(LooseQty) > Val(footBreakQty) Then
                         CType(footer1.FindControl("txt_looseqty"), HtmlInputText).Value = ""
                         CType(footer1.FindControl("txt_looseqty"), HtmlInputText).Focus()
                         _genfun.RunScript(Me, "ShowError('Warning','Issue Loose Qty should be less than or equal to Breakable Qty');", False)
@@ -553,7 +550,7 @@ Partial Class Indent_DeptWiseIssue
 
                     'SOLDEREX-226/07/03/17 - Stockable Item is not reducing the StockQuantity properly if IssueQty and Stock is Zero
                     If Val(QOH) = 0 Then
-                        If Val(LooseIssueQty) > Val(QOHLooseQty) Then
+                        If Val(LooseQty) > Val(QOHLooseQty) Then
                             CType(footer1.FindControl("txt_looseqty"), HtmlInputText).Value = ""
                             CType(footer1.FindControl("txt_looseqty"), HtmlInputText).Focus()
                             _genfun.RunScript(Me, "ShowError('Warning','Issue Loose Qty should be less than or equal to Loose Qty on Hand');", False)
@@ -583,11 +580,11 @@ Partial Class Indent_DeptWiseIssue
                 If footBreakable = "Y" Then
                     If Val(LooseQty) > 0 Then
                         If MrpType = "N" Then
-                            Amt = Amt + mrp / footBreakQtyText * LooseQty
+                            Amt = Amt + mrp / footBreakQty * LooseQty
                         ElseIf MrpType = "B" Then
-                            Amt = Amt + (mrp / (IIf(Pack = "0", "1", Pack)) / (IIf(Strip = "0", "1", Strip)) / (IIf(footBreakQtyText = "0", "1", footBreakQtyText))) * LooseQty
+                            Amt = Amt + (mrp / (IIf(Pack = "0", "1", Pack)) / (IIf(Strip = "0", "1", Strip)) / (IIf(footBreakQty = "0", "1", footBreakQty))) * LooseQty
                         Else
-                            Amt = Amt + ((mrp / (IIf(Strip = "0", "1", Strip)) / (IIf(footBreakQtyText = "0", "1", footBreakQtyText))) * LooseQty)
+                            Amt = Amt + ((mrp / (IIf(Strip = "0", "1", Strip)) / (IIf(footBreakQty = "0", "1", footBreakQty))) * LooseQty)
                         End If
                     End If
                 End If
