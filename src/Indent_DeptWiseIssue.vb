@@ -1392,8 +1392,8 @@ Partial Class Indent_DeptWiseIssue
         End Try
     End Sub
     Private Sub CalculateAmount(ByRef _Dtprow As DataRow)
-        Dim ReqQty As Double = 0
-        Dim Amount As Double
+        Dim Amount As Double = 0
+        Dim Mrp As Double
         Dim Strip As Double
         Dim Pack As Double
         Dim BreakQty As Integer
@@ -1401,31 +1401,31 @@ Partial Class Indent_DeptWiseIssue
         Dim Issueqty As Integer = _Dtprow("issueqty")
         Dim Looseqty As Integer = _Dtprow("looseqty")
         Dim Mrptype As String = _Dtprow("mrptype")
-        Amount = _Dtprow("itnmrp")
+        Mrp = _Dtprow("itnmrp")
         Pack = _Dtprow("itnpack")
         Strip = _Dtprow("itnstrip")
         Breakable = _Dtprow("Breakable")
         BreakQty = _Dtprow("BreakQty")
         If Val(Issueqty) > 0 Then
             If Mrptype = "N" Then
-                ReqQty = Val(Amount) * Val(Issueqty)
+                Amount = Val(Mrp) * Val(Issueqty)
             ElseIf Mrptype = "B" Then
-                ReqQty = (Amount / (IIf(Pack = "0", "1", Pack)) / (IIf(Strip = "0", "1", Strip))) * Issueqty
+                Amount = (Mrp / (IIf(Pack = "0", "1", Pack)) / (IIf(Strip = "0", "1", Strip))) * Issueqty
             Else
-                ReqQty = (Amount / (IIf(Strip = "0", "1", Strip))) * Issueqty
+                Amount = (Mrp / (IIf(Strip = "0", "1", Strip))) * Issueqty
             End If
         End If
         If Breakable = "Y" Then
             If Val(Looseqty) > 0 Then
                 If (Mrptype = "N") Then
-                    ReqQty = ReqQty + Amount / BreakQty * Looseqty
+                    Amount = Amount + Mrp / BreakQty * Looseqty
                 ElseIf (Mrptype = "B") Then
-                    ReqQty = (ReqQty) + (Amount / (IIf(Pack = "0", "1", Pack)) / (IIf(Strip = "0", "1", Strip)) / (IIf(BreakQty = "0", "1", BreakQty))) * Looseqty
+                    Amount = (Amount) + (Mrp / (IIf(Pack = "0", "1", Pack)) / (IIf(Strip = "0", "1", Strip)) / (IIf(BreakQty = "0", "1", BreakQty))) * Looseqty
                 Else
-                    ReqQty = (ReqQty) + ((Amount / (IIf(Strip = "0", "1", Strip)) / (IIf(BreakQty = "0", "1", BreakQty))) * Looseqty)
+                    Amount = (Amount) + ((Mrp / (IIf(Strip = "0", "1", Strip)) / (IIf(BreakQty = "0", "1", BreakQty))) * Looseqty)
                 End If
             End If
         End If
-        _Dtprow("ItAmount") = ReqQty
+        _Dtprow("ItAmount") = Amount
     End Sub
 End Class
