@@ -40,8 +40,8 @@ Partial Class Indent_DeptWiseIssue
         Else
             _genfun.RunScript(Me, "DateShow();", False)
             _HospitalDto = _IndentBLL.GetHospitalSettings
-            decimalCount = Convert.ToDecimal(_HospitalDto.HospitalDecimal)
-            InventoryCount = Convert.ToDecimal(_HospitalDto.HospitalInventoryDecimal)
+            decimalCount = _HospitalDto.HospitalDecimal
+            InventoryCount = _HospitalDto.HospitalInventoryDecimal
         End If
     End Sub
     Sub _LoadData()
