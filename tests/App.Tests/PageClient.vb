@@ -15,7 +15,7 @@ Public Class PageClient
     Private pageQuery As String = ""
     Public Scripts As String = ""
 
-    ''' <summary>Signs in through the stand-in, which redirects to the page (or to returnPath).</summary>
+    ''' <summary>Signs in through the stand-in, which redirects to the page with the query.</summary>
     Public Shared Function Open(Optional ByVal query As String = "", Optional ByVal signInExtra As String = "") As PageClient
         Dim client As New PageClient With {.pageQuery = query}
         client.Load(SignIn & signInExtra & "&ReturnUrl=" & Uri.EscapeDataString(PagePath & query))
